@@ -60,6 +60,75 @@ Public Class frmCalendar
     End Sub
 
     ''' <summary>
+    ''' Creates the form's objects, fills the users, applies the key check to the date buttons and
+    ''' builds the calendar on today's month. Data is read only once bCalendarLoaded is True.
+    ''' </summary>
+    Private Sub frmCalendar_Load(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            notify = New clsNotify
+            util = New clsUtilityLib
+            users = New clsUsers
+            rpt = New clsReports
+            extype = New clsExercise_Types
+            userprefs = New clsUser_Preferences
+            hashUsers = New Hashtable
+            iUserID = -1
+
+            FillComboBoxes()
+            SetupCalendar()
+
+            bCalendarEnabled = CheckForKey()
+            CtrlCalendar1.CalendarEnabled = bCalendarEnabled
+
+            If bReadyToBuildCalendar = True Then
+                CtrlCalendar1.Month = Today.Month
+                CtrlCalendar1.Year = Today.Year
+                CtrlCalendar1.LoadControl()
+                CtrlCalendar1.BuildCalendar()
+                GetExerciseData()
+                SetFormSize()
+            End If
+
+            bCalendarLoaded = True
+        Catch Ex As Exception
+            Dim ErrHand As New clsErrorHandler
+            notify.ErrorNotification("Problem loading form.", ErrHand.InsertError("frmCalendar.frmCalendar_Load->" & Ex.Message), "Program Error")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the previous, current and next month of the calendar and builds their links, the
+    ''' week labels and the month and year totals. bTotalsOnly True, when only the totals type
+    ''' changed, keeps the rows already read and recomputes the totals alone.
+    ''' </summary>
+    Private Sub GetExerciseDataForMonth(ByVal bTotalsOnly As Boolean)
+        Try
+            Dim fMonthDist, fMonthMin As Double
+            Dim iMonthRuns, iMonthWeeks As Integer
+
+            dtCurrentMonth = New Date(CtrlCalendar1.Year, CtrlCalendar1.Month, 1)
+
+            If bTotalsOnly = False OrElse dtblCurrMnthEx Is Nothing Then
+                dtblPrevMnthEx = GetMonthExercises(dtCurrentMonth.AddMonths(-1))
+                dtblCurrMnthEx = GetMonthExercises(dtCurrentMonth)
+                dtblNextMnthEx = GetMonthExercises(dtCurrentMonth.AddMonths(1))
+                AddExerciseDataToArray(dtblPrevMnthEx, arrPrevMonthLinks, False)
+                AddExerciseDataToArray(dtblNextMnthEx, arrNextMonthLinks, False)
+            End If
+
+            AddExerciseDataToArray(dtblCurrMnthEx, arrCurrMonthLinks, True, fMonthDist, fMonthMin, iMonthRuns)
+            iMonthWeeks = GetWeeklyData(dtCurrentMonth, dtblCurrMnthEx)
+            AddMonthYearTotals(fMonthDist, fMonthMin, iMonthRuns, iMonthWeeks, dtCurrentMonth)
+        Catch Ex As Exception
+            Throw New Exception("frmCalendar.GetExerciseDataForMonth->" & Ex.Message, Ex)
+        End Try
+    End Sub
+
+    Private Function GetMonthExercises(ByVal dtMonth As Date) As DataTable
+        Return rpt.GetExercisesForMonth(CtrlCalendar1.GetMonthName(dtMonth.Month), CStr(dtMonth.Year))
+    End Function
+
+    ''' <summary>
     ''' Applies the selected user's colour preferences to the calendar. userprefs must already carry
     ''' the user's ID, which cbUser_SelectedIndexChanged sets before calling this.
     ''' </summary>

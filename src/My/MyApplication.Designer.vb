@@ -15,5 +15,9 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = My.Forms.frmCalendar
         End Sub
+
+        Protected Overrides Sub OnCreateSplashScreen()
+            Me.SplashScreen = Global.ExerciseLog2.frmSplashScreen
+        End Sub
     End Class
 End Namespace
