@@ -1,0 +1,110 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Shared set-up for the tests: a fresh database beside the test executable, a user with the
+''' default exercise types, exercises added through clsExercise_Master, and a driver that answers
+''' the modal dialogs a form opens, so that no test waits on one.
+''' </summary>
+Public Module TestSupport
+
+    Public Sub FreshDatabase()
+        For Each sFile As String In {"ExLogDB.mdb", "ExKeyFile"}
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, sFile))
+        Next
+    End Sub
+
+    Public Function AddUser(ByVal sName As String, Optional ByVal bMiles As Boolean = True) As Integer
+        Dim user As New clsUsers
+        user.User_Name = sName
+        user.Distance_Is_Miles = bMiles
+        user.Weight_Is_Pounds = True
+        Return user.InsertUser()
+    End Function
+
+    Public Function TypeID(ByVal iUserID As Integer, ByVal sName As String) As Integer
+        Dim extype As New clsExercise_Types
+        extype.User_ID = iUserID
+        Return extype.GetExTypeID_ForName(sName)
+    End Function
+
+    Public Function AddExercise(ByVal iExTypeID As Integer, ByVal dtDate As Date, ByVal sTime As String, ByVal fMiles As Double, Optional ByVal iCourseID As Integer = -1) As Integer
+        Dim util As New clsUtilityLib
+        Dim exMst As New clsExercise_Master
+        exMst.Exercise_Type_ID = iExTypeID
+        exMst.Exercise_Date = dtDate
+        exMst.Exercise_Time = sTime
+        exMst.Exercise_Minutes = util.GetMinutes(sTime)
+        exMst.Exercise_Day = dtDate.DayOfWeek.ToString
+        exMst.Miles = fMiles
+        exMst.Course_ID = iCourseID
+        exMst.Kilometers = If(fMiles = -1, -1, CDbl(util.ComputeKilometers(CStr(fMiles))))
+        exMst.UserFieldValues = New ArrayList
+        Return exMst.InsertExerciseRecord()
+    End Function
+
+    Public Function AddCourse(ByVal iExTypeID As Integer, ByVal sName As String) As Integer
+        Dim course As New clsCourses
+        course.Exercise_Type_ID = iExTypeID
+        course.Course_Name = sName
+        Return course.InsertCourse()
+    End Function
+
+    Public Function FindControl(ByVal parent As Control, ByVal sText As String) As Control
+        For Each ctl As Control In parent.Controls
+            If ctl.Text = sText Then Return ctl
+            Dim found As Control = FindControl(ctl, sText)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Click(ByVal parent As Control, ByVal sText As String)
+        CType(FindControl(parent, sText), Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs body and answers each modal dialog it opens with the next action, in order. A dialog
+    ''' left over when the actions run out is closed and reported, so a test fails instead of
+    ''' waiting. Returns the titles and texts of the dialogs seen.
+    ''' </summary>
+    Public Function WithDialogs(ByVal body As Action, ParamArray actions() As Action(Of Form)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim pending As New Queue(Of Action(Of Form))(actions)
+        Dim handled As New HashSet(Of Form)
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+                                       If before.Contains(frm) OrElse handled.Contains(frm) OrElse Not frm.Visible OrElse Not frm.Modal Then Continue For
+                                       handled.Add(frm)
+                                       Dim sLabels As String = String.Join(" ", frm.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                       seen.Add(frm.GetType.Name & ": " & frm.Text & " | " & sLabels)
+                                       If pending.Count > 0 Then
+                                           ' Run from the dialog's queue, not inside Tick, so a
+                                           ' dialog the action opens is answered in turn.
+                                           Dim act As Action(Of Form) = pending.Dequeue()
+                                           frm.BeginInvoke(New MethodInvoker(Sub() act(frm)))
+                                       Else
+                                           seen.Add("UNEXPECTED")
+                                           frm.Close()
+                                       End If
+                                       Exit For
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            body()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Assert.DoesNotContain("UNEXPECTED", seen)
+        Assert.Empty(pending)
+        Return seen
+    End Function
+
+    Public Function Press(ByVal sButton As String) As Action(Of Form)
+        Return Sub(frm) Click(frm, sButton)
+    End Function
+
+End Module
