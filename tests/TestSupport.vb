@@ -58,6 +58,13 @@ Public Module TestSupport
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' A click on any control, as the mouse gives it.
+    ''' </summary>
+    Public Sub RaiseClick(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+    End Sub
+
     Public Sub Click(ByVal parent As Control, ByVal sText As String)
         CType(FindControl(parent, sText), Button).PerformClick()
     End Sub
@@ -97,6 +104,11 @@ Public Module TestSupport
         Finally
             timer.Stop()
             timer.Dispose()
+            ' Dialogs the program leaves to the finalizer are disposed here, while their owner
+            ' still lives: Mono's finalizer would lay out the owner after it is gone.
+            For Each frm As Form In handled
+                If Not frm.IsDisposed Then frm.Dispose()
+            Next
         End Try
         Assert.DoesNotContain("UNEXPECTED", seen)
         Assert.Empty(pending)
