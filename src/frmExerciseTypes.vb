@@ -77,7 +77,6 @@ Public Class frmExerciseTypes
             End With
 
             With dgvFields
-                .EditMode = DataGridViewEditMode.EditOnEnter
                 .RowHeadersVisible = False
 
                 Dim txtNameCol As New DataGridViewTextBoxColumn

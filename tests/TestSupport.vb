@@ -65,6 +65,16 @@ Public Module TestSupport
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Types a value into a grid cell as a user does: through the cell's editing control.
+    ''' </summary>
+    Public Sub TypeInCell(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal sColumn As String, ByVal sValue As String)
+        dgv.CurrentCell = dgv.Rows(iRow).Cells(sColumn)
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = sValue
+        dgv.EndEdit()
+    End Sub
+
     Public Sub Click(ByVal parent As Control, ByVal sText As String)
         CType(FindControl(parent, sText), Button).PerformClick()
     End Sub
@@ -80,7 +90,14 @@ Public Module TestSupport
         Dim handled As New HashSet(Of Form)
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 150}
+        Dim dtDeadline As Date = Now.AddSeconds(30)
         AddHandler timer.Tick, Sub()
+                                   If Now > dtDeadline Then
+                                       ' A dialog that no action closed: close the newest so the test ends.
+                                       seen.Add("UNEXPECTED: timed out")
+                                       Application.OpenForms.Cast(Of Form).Last(Function(f) Not before.Contains(f)).Close()
+                                       Exit Sub
+                                   End If
                                    For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
                                        If before.Contains(frm) OrElse handled.Contains(frm) OrElse Not frm.Visible OrElse Not frm.Modal Then Continue For
                                        handled.Add(frm)
@@ -92,7 +109,7 @@ Public Module TestSupport
                                            Dim act As Action(Of Form) = pending.Dequeue()
                                            frm.BeginInvoke(New MethodInvoker(Sub() act(frm)))
                                        Else
-                                           seen.Add("UNEXPECTED")
+                                           seen.Add("UNEXPECTED: " & frm.Text)
                                            frm.Close()
                                        End If
                                        Exit For
@@ -110,7 +127,7 @@ Public Module TestSupport
                 If Not frm.IsDisposed Then frm.Dispose()
             Next
         End Try
-        Assert.DoesNotContain("UNEXPECTED", seen)
+        Assert.DoesNotContain(seen, Function(sSeen) sSeen.StartsWith("UNEXPECTED"))
         Assert.Empty(pending)
         Return seen
     End Function
