@@ -115,7 +115,6 @@ Public Class frmEquipment
 
     Private Sub tabAddEquipment_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabAddEquipment.Enter
         bEditMode = False
-        Me.ActiveControl = txtMake
     End Sub
 
     Private Sub tabAddEquipment_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabAddEquipment.Leave
@@ -157,7 +156,7 @@ Public Class frmEquipment
             End With
 
             With dgvEquipment
-                .EditMode = DataGridViewEditMode.EditOnEnter
+                .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
                 .ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Raised
                 .CellBorderStyle = DataGridViewCellBorderStyle.Single

@@ -133,7 +133,7 @@ Public Class CalendarTests
         Dim frm As frmCalendar = OpenCalendar()
         frm.cbExerciseTypes.Text = "Cycling"
         Assert.Contains("Avg MPH=", frm.lblMonthTotals.Text)
-        WithDialogs(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.cmdSaveExTypeForTotals, {New LinkLabelLinkClickedEventArgs(Nothing)}),
+        WithDialogs(Sub() ClickLink(frm.cmdSaveExTypeForTotals),
                     Press("OK"))
         frm.Close()
         Assert.Equal("Cycling", OpenCalendar().cbExerciseTypes.Text)

@@ -75,6 +75,13 @@ Public Module TestSupport
         dgv.EndEdit()
     End Sub
 
+    ''' <summary>
+    ''' A click on a LinkLabel's link.
+    ''' </summary>
+    Public Sub ClickLink(ByVal lnk As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(Nothing)})
+    End Sub
+
     Public Sub Click(ByVal parent As Control, ByVal sText As String)
         CType(FindControl(parent, sText), Button).PerformClick()
     End Sub
