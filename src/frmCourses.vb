@@ -368,7 +368,7 @@ Public Class frmCourses
         Dim dsCourses As DataSet
         Dim x As Integer
         ' Element order must match the grid's column order.
-        Dim psCourses(6) As String
+        Dim psCourses(5) As String
 
         Try
             dsCourses = New DataSet

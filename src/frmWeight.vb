@@ -69,7 +69,7 @@ Public Class frmWeight
         Try
             weight.Weight_ID = iWeightID
             weight.GetWeightRecord()
-            dtpickWeightDate.Text = weight.Weight_Date
+            dtpickWeightDate.Value = weight.Weight_Date
             txtPounds.Text = weight.Pounds
             txtKilograms.Text = weight.Kilograms
             cmdSave.Left = 55

@@ -244,7 +244,7 @@ Public Class frmWorkoutTypes
         Try
             Dim ds As New DataSet
             Dim i As Integer = 0
-            Dim dsRow(3) As String
+            Dim dsRow(2) As String
 
             workout.Exercise_Type_ID = CInt(hashExercises.Item(cbExerciseType.Text))
             ds = workout.GetWorkoutTypes(False)
