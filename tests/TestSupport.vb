@@ -114,7 +114,14 @@ Public Module TestSupport
                                            ' Run from the dialog's queue, not inside Tick, so a
                                            ' dialog the action opens is answered in turn.
                                            Dim act As Action(Of Form) = pending.Dequeue()
-                                           frm.BeginInvoke(New MethodInvoker(Sub() act(frm)))
+                                           frm.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Try
+                                                                                     act(frm)
+                                                                                 Catch ex As Exception
+                                                                                     seen.Add("UNEXPECTED: " & ex.Message)
+                                                                                     If Not frm.IsDisposed Then frm.Close()
+                                                                                 End Try
+                                                                             End Sub))
                                        Else
                                            seen.Add("UNEXPECTED: " & frm.Text)
                                            frm.Close()
@@ -134,7 +141,7 @@ Public Module TestSupport
                 If Not frm.IsDisposed Then frm.Dispose()
             Next
         End Try
-        Assert.DoesNotContain(seen, Function(sSeen) sSeen.StartsWith("UNEXPECTED"))
+        If seen.Any(Function(sSeen) sSeen.StartsWith("UNEXPECTED")) Then Assert.Fail(String.Join(" || ", seen))
         Assert.Empty(pending)
         Return seen
     End Function
