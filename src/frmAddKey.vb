@@ -1,12 +1,13 @@
 ''' <summary>
-''' Key dialog for the trial. No key is issued with this copy: ValidKey is made anew for each
-''' dialog and never shown or stored, so every entered key and every key file is refused and the
-''' program stays in its trial, which allows TrialRecordLimit exercise records.
+''' Key dialog for the trial. No key is issued with this copy: ValidKey is a lone surrogate
+''' character, which no typed text and no text read from a file can equal, so every entered key
+''' and every key file is refused and the program stays in its trial, which allows
+''' TrialRecordLimit exercise records.
 ''' </summary>
 Public Class frmAddKey
     Public Const TrialRecordLimit As Integer = 50
     Dim notify As clsNotify
-    ReadOnly sValidKey As String = Guid.NewGuid().ToString()
+    ReadOnly sValidKey As String = ChrW(&HD800)
 
     Public ReadOnly Property EnteredKey() As String
         Get
