@@ -244,8 +244,7 @@ Public Class frmExerciseTypes
 
             For Each row As DataGridViewRow In dgvFields.Rows
                 fld = New Field_Def
-                fld.FieldName = CStr(row.Cells("Field_Name").Value) & ""
-                fld.FieldName = fld.FieldName.Trim
+                fld.FieldName = (CStr(row.Cells("Field_Name").Value) & "").Trim
                 fld.IsActive = (row.Cells("Is_Active").Value = True)
                 fld.FieldID = CInt(row.Cells("Field_ID").Value)
                 If fld.FieldName = "" Or hash.ContainsKey(fld.FieldName) Then
