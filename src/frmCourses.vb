@@ -250,8 +250,12 @@ Public Class frmCourses
     Private Sub tabAddCourse_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabAddCourse.Enter
         Try
             bEditMode = False
-            Me.ActiveControl = txtName
-            txtName.SelectAll()
+            ' Under Mono the page's Enter also runs on each focus move inside it: only focus that
+            ' comes from outside the page is put in the name box.
+            If Not tabAddCourse.ContainsFocus Then
+                Me.ActiveControl = txtName
+                txtName.SelectAll()
+            End If
         Catch ex As Exception
             Dim error_log As New clsErrorHandler
             notify.ErrorNotification("Could not open page.", error_log.InsertError("frmCourses.tabAddCourse_Enter->" & ex.Message), "Program Error")
@@ -368,7 +372,7 @@ Public Class frmCourses
         Dim dsCourses As DataSet
         Dim x As Integer
         ' Element order must match the grid's column order.
-        Dim psCourses(5) As String
+        Dim psCourses(5) As Object
 
         Try
             dsCourses = New DataSet
@@ -385,8 +389,8 @@ Public Class frmCourses
                 psCourses(1) = util.DsStrField(dsCourses.Tables(0), x, "Course_Miles", False, Nothing)
                 psCourses(2) = util.DsStrField(dsCourses.Tables(0), x, "Course_Kilometers", False, Nothing)
                 psCourses(3) = util.DsStrField(dsCourses.Tables(0), x, "Course_Description", False, Nothing)
-                ' Turned into "True"/"False" text for the Active checkbox column.
-                psCourses(4) = util.BoolToString(util.DsStrField(dsCourses.Tables(0), x, "Is_Active", False, Nothing), "True", "False")
+                ' A Boolean for the Active checkbox column: Mono's check box cell ticks no text.
+                psCourses(4) = CBool(util.BoolToString(util.DsStrField(dsCourses.Tables(0), x, "Is_Active", False, Nothing), "True", "False"))
                 ' 0 when the field is missing.
                 psCourses(5) = util.DsIntField(dsCourses.Tables(0), x, "Course_ID", 0)
 

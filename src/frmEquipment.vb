@@ -195,7 +195,7 @@ Public Class frmEquipment
         Try
             Dim ds As DataSet
             Dim i As Integer
-            Dim dsRow(6) As String
+            Dim dsRow(6) As Object
 
             equip.Exercise_Type_ID = CInt(hashExercises.Item(cbExerciseType.Text))
             ds = equip.GetAllEquipment(False, False)
@@ -207,7 +207,7 @@ Public Class frmEquipment
                 ' The cost is edited as a plain invariant number, the form the update writes.
                 dsRow(3) = util.DsFltField(ds.Tables(0), i, "Equipment_Cost", 0).ToString(Globalization.CultureInfo.InvariantCulture)
                 dsRow(4) = util.FormatDate("#" & util.DsStrField(ds.Tables(0), i, "Purchase_Date") & "#")
-                dsRow(5) = util.BoolToString(util.DsStrField(ds.Tables(0), i, "Is_Active"), "True", "False")
+                dsRow(5) = CBool(util.BoolToString(util.DsStrField(ds.Tables(0), i, "Is_Active"), "True", "False"))
                 dsRow(6) = util.DsIntField(ds.Tables(0), i, "Equipment_ID", 0)
                 dgvEquipment.Rows.Add(dsRow)
             Next

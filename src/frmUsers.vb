@@ -141,7 +141,7 @@ Public Class frmUsers
             Dim istart As Integer = 0
             ' Five slots, indexes 0 to 4, in the same order as the columns added in
             ' SetupUsersDataGrid.
-            Dim rowarray(4) As String
+            Dim rowarray(4) As Object
 
             ds = users.GetUsers(False)
 
@@ -149,7 +149,7 @@ Public Class frmUsers
                 rowarray(0) = util.DsStrField(ds.Tables(0), istart, "User_Name", False, Nothing)
                 rowarray(1) = util.BoolToString(util.DsStrField(ds.Tables(0), istart, "Distance_Is_Miles", False, Nothing), "Miles", "Kilometers")
                 rowarray(2) = util.BoolToString(util.DsStrField(ds.Tables(0), istart, "Weight_Is_Pounds", False, Nothing), "Pounds", "Kilograms")
-                rowarray(3) = util.BoolToString(util.DsStrField(ds.Tables(0), istart, "Is_Active", False, Nothing), "True", "False")
+                rowarray(3) = CBool(util.BoolToString(util.DsStrField(ds.Tables(0), istart, "Is_Active", False, Nothing), "True", "False"))
                 rowarray(4) = util.DsIntField(ds.Tables(0), istart, "User_ID", 0)
                 dgvUsers.Rows.Add(rowarray)
             Next
@@ -163,8 +163,12 @@ Public Class frmUsers
     Private Sub tabAddUser_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabAddUser.Enter
         Try
             ErrorProvider1.SetError(txtUserName, "")
-            Me.ActiveControl = txtUserName
-            txtUserName.SelectAll()
+            ' Under Mono the page's Enter also runs on each focus move inside it: only focus that
+            ' comes from outside the page is put in the name box.
+            If Not tabAddUser.ContainsFocus Then
+                Me.ActiveControl = txtUserName
+                txtUserName.SelectAll()
+            End If
         Catch ex As Exception
             Dim eh As New clsErrorHandler
             notify.ErrorNotification("Could not open page.", eh.InsertError("frmUsers.tabAddUser_Enter->" & ex.Message), "Program Error")

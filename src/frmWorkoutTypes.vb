@@ -140,8 +140,12 @@ Public Class frmWorkoutTypes
             ' The flag makes exercise changes reload the grid only while the edit tab is showing.
             bEditMode = False
 
-            Me.ActiveControl = txtWorkoutType
-            txtWorkoutType.SelectAll()
+            ' Under Mono the page's Enter also runs on each focus move inside it: only focus that
+            ' comes from outside the page is put in the name box.
+            If Not tabAddWorkoutType.ContainsFocus Then
+                Me.ActiveControl = txtWorkoutType
+                txtWorkoutType.SelectAll()
+            End If
 
         Catch ex As Exception
             Dim err As New clsErrorHandler
@@ -244,7 +248,7 @@ Public Class frmWorkoutTypes
         Try
             Dim ds As New DataSet
             Dim i As Integer = 0
-            Dim dsRow(2) As String
+            Dim dsRow(2) As Object
 
             workout.Exercise_Type_ID = CInt(hashExercises.Item(cbExerciseType.Text))
             ds = workout.GetWorkoutTypes(False)
@@ -252,9 +256,9 @@ Public Class frmWorkoutTypes
             For i = 0 To ds.Tables(0).Rows.Count - 1
 
                 dsRow(0) = util.DsStrField(ds.Tables(0), i, "Workout_Type", False)
-                ' Converted to "True"/"False" text so the check box cell can parse it.
-                dsRow(1) = util.BoolToString(util.DsStrField(ds.Tables(0), i, "Is_Active"), _
-                                                 "True", "False")
+                ' A Boolean for the check box cell: Mono's ticks no "True"/"False" text.
+                dsRow(1) = CBool(util.BoolToString(util.DsStrField(ds.Tables(0), i, "Is_Active"), _
+                                                 "True", "False"))
                 ' A row with no ID gets 0.
                 dsRow(2) = util.DsIntField(ds.Tables(0), i, "Workout_Type_ID", 0)
                 dgvWorkouts.Rows.Add(dsRow)

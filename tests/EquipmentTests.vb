@@ -56,8 +56,9 @@ Public Class EquipmentTests
                         frmEquip.TabControl1.SelectedTab = frmEquip.tabEditEquipment
                         Assert.Equal(2, frmEquip.dgvEquipment.Rows.Count)
                         TypeInCell(frmEquip.dgvEquipment, 0, "Equipment_Cost", "99.5")
-                        frmEquip.dgvEquipment.Rows(1).Cells("Is_Active").Value = False
-                        frmEquip.cmdUpdate.PerformClick()
+                        Assert.Equal(Of Object)(True, frmEquip.dgvEquipment.Rows(1).Cells("Is_Active").FormattedValue)
+                        ClickCell(frmEquip.dgvEquipment, 1, "Is_Active")
+                        ClickWithMouse(frmEquip.cmdUpdate)
                     End Sub,
                     Press("Yes"))
         Assert.Equal({"Asics GT2000"}, ActiveEquipment())

@@ -15,7 +15,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub UsersRenamedReorderedAndUnitsChanged()
+    Public Sub UsersRenamedReorderedDeactivatedAndUnitsChanged()
         AddUser("Bob")
         WithDialogs(Sub() frm.AddEditUsersToolStripMenuItem.PerformClick(),
                     Sub(f)
@@ -25,10 +25,12 @@ Public Class FormsTests
                         frmUser.cmdUp.PerformClick()
                         TypeInCell(frmUser.dgvUsers, 0, "User_Name", "Robert")
                         frmUser.dgvUsers.Rows(0).Cells("Distance_Is_Miles").Value = "Kilometers"
-                        frmUser.cmdUpdate.PerformClick()
+                        Assert.Equal(Of Object)(True, frmUser.dgvUsers.Rows(1).Cells("Is_Active").FormattedValue)
+                        ClickCell(frmUser.dgvUsers, 1, "Is_Active")
+                        ClickWithMouse(frmUser.cmdUpdate)
                     End Sub,
                     Press("Yes"))
-        Assert.Equal({"Robert", "Alice"}, frm.cbUser.Items.Cast(Of String).ToArray)
+        Assert.Equal({"Robert"}, frm.cbUser.Items.Cast(Of String).ToArray)
         Dim user As New clsUsers
         user.User_ID = iUserID + 1
         Assert.False(user.IsDistMiles())
@@ -52,8 +54,9 @@ Public Class FormsTests
                         frmWork.cbExerciseType.Text = "Running"
                         frmWork.TabControl1.SelectedTab = frmWork.tabEditWorkoutType
                         TypeInCell(frmWork.dgvWorkouts, 0, "Workout_Type", "Easy")
-                        frmWork.dgvWorkouts.Rows(1).Cells("Is_Active").Value = False
-                        frmWork.cmdUpdate.PerformClick()
+                        Assert.Equal(Of Object)(True, frmWork.dgvWorkouts.Rows(1).Cells("Is_Active").FormattedValue)
+                        ClickCell(frmWork.dgvWorkouts, 1, "Is_Active")
+                        ClickWithMouse(frmWork.cmdUpdate)
                     End Sub,
                     Press("Yes"))
         Dim workout As New clsWorkout_Types
@@ -63,15 +66,19 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub CoursesAddedThenEdited()
+    Public Sub CoursesAddedThenEditedAndDeactivated()
         WithDialogs(Sub() frm.AddEditCoursesToolStripMenuItem.PerformClick(),
                     Sub(f)
                         Dim frmCourse As frmCourses = CType(f, frmCourses)
                         frmCourse.cbExerciseType.Text = "Running"
-                        frmCourse.txtName.Text = "Park Loop"
-                        frmCourse.txtMiles.Text = "3.1"
+                        ClickWithMouse(frmCourse.txtName)
+                        TypeKeys(f, "Park Loop")
+                        ClickWithMouse(frmCourse.txtMiles)
+                        TypeKeys(f, "3.1")
                         Assert.Equal("4.99", frmCourse.txtKilometers.Text)
-                        frmCourse.cmdInsert.PerformClick()
+                        ClickWithMouse(frmCourse.txtDescription)
+                        TypeKeys(f, "by the lake")
+                        ClickWithMouse(frmCourse.cmdInsert)
                     End Sub,
                     Press("Yes"))
         WithDialogs(Sub() frm.AddEditCoursesToolStripMenuItem.PerformClick(),
@@ -80,14 +87,18 @@ Public Class FormsTests
                         frmCourse.cbExerciseType.Text = "Running"
                         frmCourse.TabControl1.SelectedTab = frmCourse.tabEditCourse
                         TypeInCell(frmCourse.dgvCourses, 0, "Course_Miles", "5")
-                        frmCourse.cmdUpdate.PerformClick()
+                        Assert.Equal(Of Object)(True, frmCourse.dgvCourses.Rows(0).Cells("Is_Active").FormattedValue)
+                        ClickCell(frmCourse.dgvCourses, 0, "Is_Active")
+                        ClickWithMouse(frmCourse.cmdUpdate)
                     End Sub,
                     Press("Yes"))
         Dim course As New clsCourses
         course.Exercise_Type_ID = iRunning
-        Dim dt As DataTable = course.GetCourses(True).Tables(0)
+        Dim dt As DataTable = course.GetCourses(False).Tables(0)
+        Assert.Equal({"Park Loop", "by the lake"}, {CStr(dt.Rows(0)("Course_Name")), CStr(dt.Rows(0)("Course_Description"))})
         Assert.Equal(5.0, CDbl(dt.Rows(0)("Course_Miles")))
         Assert.Equal(8.05, CDbl(dt.Rows(0)("Course_Kilometers")))
+        Assert.Empty(course.GetCourses(True).Tables(0).Rows)
         frm.Close()
     End Sub
 

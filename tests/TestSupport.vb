@@ -66,6 +66,32 @@ Public Module TestSupport
     End Sub
 
     ''' <summary>
+    ''' A left click in the middle of a control, or of a rectangle of it, sent through its window
+    ''' procedure as the mouse's messages arrive, so that focus moves as it does on screen.
+    ''' </summary>
+    Public Sub ClickWithMouse(ByVal ctl As Control, Optional ByVal rect As Rectangle = Nothing)
+        If rect.IsEmpty Then rect = ctl.ClientRectangle
+        Dim lParam As New IntPtr(((rect.Y + rect.Height \ 2) << 16) Or (rect.X + rect.Width \ 2))
+        ' WM_MOUSEMOVE, WM_LBUTTONDOWN (with MK_LBUTTON), WM_LBUTTONUP.
+        For Each iMsg As Integer In {&H200, &H201, &H202}
+            Dim msg As Message = Message.Create(ctl.Handle, iMsg, New IntPtr(If(iMsg = &H201, 1, 0)), lParam)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {msg})
+        Next
+        Application.DoEvents()
+    End Sub
+
+    Public Sub ClickCell(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal sColumn As String)
+        ClickWithMouse(dgv, dgv.GetCellDisplayRectangle(dgv.Columns(sColumn).Index, iRow, False))
+    End Sub
+
+    ''' <summary>
+    ''' Types into whatever has the focus, replacing its selected text, as keys do.
+    ''' </summary>
+    Public Sub TypeKeys(ByVal frm As Form, ByVal sText As String)
+        CType(frm.ActiveControl, TextBoxBase).SelectedText = sText
+    End Sub
+
+    ''' <summary>
     ''' Types a value into a grid cell as a user does: through the cell's editing control.
     ''' </summary>
     Public Sub TypeInCell(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal sColumn As String, ByVal sValue As String)
