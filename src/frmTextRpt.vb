@@ -1396,7 +1396,7 @@ Public Class frmTextRpt
     ''' Row headers are shown only for full and competition reports (see SetupDataGrid). Only those
     ''' grids carry the Exercise_ID column read here.
     ''' </summary>
-    Private Sub dgvRpt_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvRpt.RowHeaderMouseDoubleClick
+    Private Sub dgvRpt_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvRpt.RowHeaderMouseDoubleClick, dgvRpt.CellMouseDoubleClick
         '*****************************************************
         'Purpose: allows the user to edit a exercise in the grid
         'Parameters: dgvRpt

@@ -247,7 +247,7 @@ Public Class frmWeightRpt
         End Try
     End Sub
 
-    Private Sub dgvWeight_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvWeight.RowHeaderMouseDoubleClick
+    Private Sub dgvWeight_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvWeight.RowHeaderMouseDoubleClick, dgvWeight.CellMouseDoubleClick
         Try
             Dim frmWgt As New frmWeight
 

@@ -24,9 +24,8 @@ Public Class ReportTests
         Return dgv.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
     End Function
 
-    Private Shared Sub RowHeaderDoubleClick(ByVal dgv As DataGridView, ByVal iRow As Integer)
-        dgv.Rows(iRow).Selected = True
-        GetType(DataGridView).GetMethod("OnRowHeaderMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellMouseEventArgs(-1, iRow, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+    Private Shared Sub RowDoubleClick(ByVal dgv As DataGridView, ByVal iRow As Integer)
+        ClickWithMouse(dgv, dgv.GetCellDisplayRectangle(dgv.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index, iRow, False), True)
     End Sub
 
     <Fact>
@@ -46,7 +45,7 @@ Public Class ReportTests
                         frmRpt.dtPickEnd.Value = dtFirst.AddYears(-1)
                         frmRpt.cmdCreateRpt.PerformClick()
                         Assert.Equal(1, DataRows(frmRpt.dgvRpt))
-                        RowHeaderDoubleClick(frmRpt.dgvRpt, 0)
+                        RowDoubleClick(frmRpt.dgvRpt, 0)
                         Assert.Contains("0:25:00", frmRpt.dgvRpt.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.FormattedValue)))
                         f.Close()
                     End Sub,
@@ -175,8 +174,8 @@ Public Class ReportTests
                         frmWgRpt.cmdCreateRpt.PerformClick()
                         Assert.Equal(2, DataRows(frmWgRpt.dgvWeight))
                         Assert.Equal(2, frmWgRpt.zedChrtWeight.GraphPane.CurveList(0).Points.Count)
-                        RowHeaderDoubleClick(frmWgRpt.dgvWeight, 0)
-                        RowHeaderDoubleClick(frmWgRpt.dgvWeight, 0)
+                        RowDoubleClick(frmWgRpt.dgvWeight, 0)
+                        RowDoubleClick(frmWgRpt.dgvWeight, 0)
                         Assert.Equal(1, DataRows(frmWgRpt.dgvWeight))
                         f.Close()
                     End Sub,

@@ -66,15 +66,19 @@ Public Module TestSupport
     End Sub
 
     ''' <summary>
-    ''' A left click in the middle of a control, or of a rectangle of it, sent through its window
-    ''' procedure as the mouse's messages arrive, so that focus moves as it does on screen.
+    ''' A left click (or double-click) in the middle of a control, or of a rectangle of it, sent
+    ''' through its window procedure as the mouse's messages arrive, so that focus moves and
+    ''' events are raised as they are on screen.
     ''' </summary>
-    Public Sub ClickWithMouse(ByVal ctl As Control, Optional ByVal rect As Rectangle = Nothing)
+    Public Sub ClickWithMouse(ByVal ctl As Control, Optional ByVal rect As Rectangle = Nothing, Optional ByVal bDouble As Boolean = False)
         If rect.IsEmpty Then rect = ctl.ClientRectangle
         Dim lParam As New IntPtr(((rect.Y + rect.Height \ 2) << 16) Or (rect.X + rect.Width \ 2))
-        ' WM_MOUSEMOVE, WM_LBUTTONDOWN (with MK_LBUTTON), WM_LBUTTONUP.
-        For Each iMsg As Integer In {&H200, &H201, &H202}
-            Dim msg As Message = Message.Create(ctl.Handle, iMsg, New IntPtr(If(iMsg = &H201, 1, 0)), lParam)
+        ' WM_MOUSEMOVE, WM_LBUTTONDOWN, WM_LBUTTONUP, then WM_LBUTTONDBLCLK and WM_LBUTTONUP.
+        Dim messages As New List(Of Integer) From {&H200, &H201, &H202}
+        If bDouble Then messages.AddRange({&H203, &H202})
+        For Each iMsg As Integer In messages
+            ' MK_LBUTTON while the button is down.
+            Dim msg As Message = Message.Create(ctl.Handle, iMsg, New IntPtr(If(iMsg = &H202 OrElse iMsg = &H200, 0, 1)), lParam)
             GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {msg})
         Next
         Application.DoEvents()
