@@ -73,7 +73,7 @@ Public Class ctrlCalendar
     ''' <summary>
     ''' Each list serves one part of the grid in AddLinksOnDate. PrevMonthLinks covers the cells
     ''' before the 1st, CurrMonthLinks the month's days, and NextMonthLinks the cells after the last
-    ''' day, the hidden row included. An entry in the wrong list is not shown even when its date is
+    ''' day, the hidden rows included. An entry in the wrong list is not shown even when its date is
     ''' on screen. A list left as Nothing shows no entries.
     ''' </summary>
     Private arrCurrMonthLinks As ArrayList
@@ -381,11 +381,11 @@ Public Class ctrlCalendar
 
         ' BuildCalendar first puts one prev-month cell in row 1 for each weekday before the 1st.
         ' Then comes every day of the month at column DayOfWeek, then next-month cells to the end
-        ' of the last row, and then one hidden extra row if fewer than six rows were used. That
-        ' always makes 35 or 42 buttons: a four-row month gets a hidden fifth row, a five-row
-        ' month a hidden sixth, and a six-row month none. Worked: a 30-day month starting on
-        ' Sunday fills rows 1 to 5, with the 29th, the 30th and five next-month cells in row 5,
-        ' and a hidden row 6.
+        ' of the last row, and then hidden extra rows until six rows are used. That always makes
+        ' 42 buttons: a four-row month gets a hidden fifth and sixth row, a five-row month a
+        ' hidden sixth, and a six-row month none. Worked: a 30-day month starting on Sunday fills
+        ' rows 1 to 5, with the 29th, the 30th and five next-month cells in row 5, and a hidden
+        ' row 6.
         Try
 
             'Temporary button
@@ -588,7 +588,7 @@ Public Class ctrlCalendar
             '---------------------------------------------------------------
             'THIS SEGMENT OF CODE IS PICKY - IT REQUIRES SOME FINESSING
             'IF NOT SET UP CORRECTLY UPON PARENT FORM LOADING
-            If w < 6 Then
+            Do While w < 6
                 'Increment Row
                 w += 1
                 'Add Next Row and Make Those Buttons Invisible
@@ -629,7 +629,7 @@ Public Class ctrlCalendar
                         arrButtonTopLocations.Add(cmdDateButton.Top)
                     End If
                 Next
-            End If
+            Loop
             '-------------------------------------------------
             '    END OF CAMERA
             '--------------------------------------------------
@@ -656,7 +656,7 @@ Public Class ctrlCalendar
         ' RefreshCalendar reuses the buttons BuildCalendar made and never adds, moves or removes
         ' any. arrButtons is in row-major grid order, so index k sits at row k \ 7 and column k
         ' Mod 7. Giving the k-th date of the new month's grid to button k therefore puts every
-        ' date under its weekday. The new month must fit in the rows BuildCalendar made (35 or 42
+        ' date under its weekday. Every month fits in the six rows BuildCalendar made (42
         ' buttons), and BuildCalendar must have run first, since arrButtons and arrLabels are
         ' created there.
         Try
@@ -2191,7 +2191,7 @@ Public Class ctrlCalendar
     '***********************************************************
     Public ReadOnly Property ButtonTopLocations() As ArrayList
         Get
-            ' One top per grid row, the hidden row included, in top-to-bottom order. Each
+            ' One top per grid row, the hidden rows included, in top-to-bottom order. Each
             ' BuildCalendar rebuilds it and RefreshCalendar leaves it unchanged; it is Nothing
             ' before the first build.
             Return arrButtonTopLocations

@@ -752,7 +752,7 @@ Public Class frmCalendar
                                       "Num Exercises" & sEquals & iMonthRuns & vbNewLine & _
                                       "Avg " & sDistLabel & sEquals & IIf(iMonthRuns > 0, Format(fMonthDist / iMonthRuns, "###0.00"), "0") & vbNewLine & _
                                       "Avg Time" & sEquals & util.MinutesToString(fMonthMinutes / iMonthRuns) & vbNewLine & _
-                                      "Avg " & sCalculation & sEquals & util.GetPace(util.MinutesToString(fMonthMinutes), fMonthDist) & vbNewLine & _
+                                      "Avg " & sCalculation & sEquals & IIf(extype.Calculate_Pace = False, util.GetMPH(util.MinutesToString(fMonthMinutes), fMonthDist), util.GetPace(util.MinutesToString(fMonthMinutes), fMonthDist)) & vbNewLine & _
                                       "Avg Weekly " & sDistLabel & sEquals & Format(fMonthDist / iMonthWeeks, "###0.00")
 
                 lblYearTotals.Text = sDistLabel & sEquals & fYearDist & vbNewLine & _
@@ -760,7 +760,7 @@ Public Class frmCalendar
                                      "Num Exercises" & sEquals & iYearRuns & vbNewLine & _
                                      "Avg " & sDistLabel & sEquals & IIf(iYearRuns > 0, Format(fYearDist / iYearRuns, "###0.00"), "0") & vbNewLine & _
                                      "Avg Time" & sEquals & util.MinutesToString(fYearMin / iYearRuns) & vbNewLine & _
-                                     "Avg " & sCalculation & sEquals & util.GetPace(util.MinutesToString(fYearMin), fYearDist) & vbNewLine & _
+                                     "Avg " & sCalculation & sEquals & IIf(extype.Calculate_Pace = False, util.GetMPH(util.MinutesToString(fYearMin), fYearDist), util.GetPace(util.MinutesToString(fYearMin), fYearDist)) & vbNewLine & _
                                      "Avg Weekly " & sDistLabel & sEquals & Format(fYearDist / iYearWeeks, "###0.00")
             Else
                 lblMonthTotals.Text = "Time" & sEquals & _

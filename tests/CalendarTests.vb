@@ -64,6 +64,7 @@ Public Class CalendarTests
         Assert.Equal(2, DateButton(frm, dtFirst.AddDays(1)).Controls.Count)
         Assert.Contains("Num Exercises=2", frm.lblMonthTotals.Text)
         Assert.Contains("Miles=7.1", frm.lblMonthTotals.Text)
+        Assert.Contains("Avg Pace=7:49", frm.lblMonthTotals.Text)
         Dim sWeek As String = frm.Controls("WelvavelCtrl1Totals").Text
         Assert.Contains("Time=", sWeek)
         frm.Close()
@@ -129,14 +130,34 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
-    Public Sub TotalsTypeChangedAndSavedIsKeptAtTheNextStart()
+    Public Sub TotalsTypeChangedShowsItsSpeedAndIsKeptAtTheNextStart()
+        AddExercise(TypeID(iUserID, "Cycling"), dtFirst, "1:30:00", 20)
         Dim frm As frmCalendar = OpenCalendar()
         frm.cbExerciseTypes.Text = "Cycling"
-        Assert.Contains("Avg MPH=", frm.lblMonthTotals.Text)
+        Assert.Contains("Avg MPH=13.33", frm.lblMonthTotals.Text)
+        Assert.Contains("Avg MPH=13.33", frm.lblYearTotals.Text)
         WithDialogs(Sub() ClickLink(frm.cmdSaveExTypeForTotals),
                     Press("OK"))
         frm.Close()
         Assert.Equal("Cycling", OpenCalendar().cbExerciseTypes.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CalendarBuiltOnAFourRowMonthShowsALaterSixRowMonth()
+        AddUser("Bob")
+        Dim frm As frmCalendar = OpenCalendar()
+        CType(Find(frm, "cbYear"), ComboBox).SelectedItem = 2026
+        CType(Find(frm, "cbMonth"), ComboBox).SelectedItem = "February"
+        frm.cbUser.Text = "Bob"
+        ' A "Problem changing month." dialog on the way fails the test.
+        WithDialogs(Sub()
+                        For i As Integer = 1 To 3
+                            ClickWithMouse(Find(frm, "cmdNextMonth"))
+                        Next
+                    End Sub)
+        Assert.Equal(5, frm.CtrlCalendar1.Month)
+        Assert.True(DateButton(frm, New Date(2026, 5, 31)).Visible)
+        frm.Close()
     End Sub
 
     <Fact>
