@@ -480,11 +480,6 @@ Public Class frmCalendar
                         iNumRecs = 0
                         'Jump to the end of the table so we don't try to read it again in case we are running a second month
                         iStartIndex = i
-
-                        'Increment the week number since we are at the end of the month
-                        'If the days in the last partial week are enough to just incrememt to the next week,
-                        'so do this inside this condition, else the last partial week throws off the count
-                        iWeekNumber += 1
                     End If
                 ElseIf (dtCurrMonth.DayOfWeek + 1) Mod 7 = 0 Then
                     'If the current date is Saturday

@@ -161,6 +161,21 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
+    Public Sub MonthEndingOnASaturdayCountsItsWeeksAndHidesTheRest()
+        AddExercise(iRunning, New Date(2026, 1, 27), "0:36:00", 4, iCourse)
+        Dim frm As frmCalendar = OpenCalendar()
+        CType(Find(frm, "cbYear"), ComboBox).SelectedItem = 2026
+        CType(Find(frm, "cbMonth"), ComboBox).SelectedItem = "January"
+        Assert.Contains("Avg Weekly Miles=0.80", frm.lblMonthTotals.Text)
+        Assert.True(frm.Controls("WelvavelCtrl5Totals").Visible)
+
+        ClickWithMouse(Find(frm, "cmdNextMonth"))
+        Assert.Equal(2, frm.CtrlCalendar1.Month)
+        Assert.False(frm.Controls("WelvavelCtrl5Totals").Visible)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub KeysAreRefusedTypedOrStored()
         Dim sKeyFile As String = IO.Path.Combine(Application.StartupPath, "ExKeyFile")
         Dim frm As New frmCalendar
