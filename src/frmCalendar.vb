@@ -118,7 +118,7 @@ Public Class frmCalendar
 
             AddExerciseDataToArray(dtblCurrMnthEx, arrCurrMonthLinks, True, fMonthDist, fMonthMin, iMonthRuns)
             iMonthWeeks = GetWeeklyData(dtCurrentMonth, dtblCurrMnthEx)
-            AddMonthYearTotals(fMonthDist, fMonthMin, iMonthRuns, iMonthWeeks, dtCurrentMonth)
+            AddMonthYearTotals(fMonthDist, fMonthMin, iMonthRuns, iMonthWeeks, dtCurrentMonth.AddMonths(1).AddDays(-1))
         Catch Ex As Exception
             Throw New Exception("frmCalendar.GetExerciseDataForMonth->" & Ex.Message, Ex)
         End Try

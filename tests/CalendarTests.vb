@@ -167,6 +167,7 @@ Public Class CalendarTests
         CType(Find(frm, "cbYear"), ComboBox).SelectedItem = 2026
         CType(Find(frm, "cbMonth"), ComboBox).SelectedItem = "January"
         Assert.Contains("Avg Weekly Miles=0.80", frm.lblMonthTotals.Text)
+        Assert.Contains("Avg Weekly Miles=0.80", frm.lblYearTotals.Text)
         Assert.True(frm.Controls("WelvavelCtrl5Totals").Visible)
 
         ClickWithMouse(Find(frm, "cmdNextMonth"))
