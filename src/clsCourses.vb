@@ -57,7 +57,7 @@ Public Class clsCourses
             ' CInt("") throws, which reaches the Catch below.
             If iReturnVal > 0 Then
                 'If Insert successful, get the new ID that was inserted, and pass back to calling program/function
-                sSQLCmd = "SELECT MAX(Course_ID) FROM Courses"
+                sSQLCmd = "SELECT MAX(Course_ID) FROM Courses WHERE Exercise_Type_ID = " & iExTypeID
                 db.ExecScalarSQL(sSQLCmd, sIDVal)
             End If
 
@@ -193,6 +193,7 @@ Public Class clsCourses
                 fCourseMiles = util.DsFltField(dsCourse.Tables(0), 0, "Course_Miles", -1)
                 fCourseKilometers = util.DsFltField(dsCourse.Tables(0), 0, "Course_Kilometers", -1)
                 sCourseDescription = util.DsStrField(dsCourse.Tables(0), 0, "Course_Description", False, Nothing)
+                bIsActive = CBool(util.BoolToString(CStr(util.DsIntField(dsCourse.Tables(0), 0, "Is_Active", 0)), "True", "False"))
             End If
 
         Catch ex As Exception

@@ -82,7 +82,7 @@ Public Class clsEquipment
             ' Catch.
             If iReturnVal > 0 Then
                 'If Insert successful, get the new ID that was inserted, and pass back to calling program/function
-                sSQLCmd = "SELECT MAX(Equipment_ID) FROM Equipment"
+                sSQLCmd = "SELECT MAX(Equipment_ID) FROM Equipment WHERE Exercise_Type_ID = " & iExTypeID
                 db.ExecScalarSQL(sSQLCmd, sIDVal)
             End If
 

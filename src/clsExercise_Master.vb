@@ -94,7 +94,7 @@ Public Class clsExercise_Master
             db.ExecSQL(sSelect, iNumRecs)
 
             'Get Primary Key
-            sSelect = "SELECT MAX(Exercise_ID) FROM Exercise_Master"
+            sSelect = "SELECT MAX(Exercise_ID) FROM Exercise_Master WHERE Exercise_Type_ID = " & iExTypeID
             db.ExecScalarSQL(sSelect, sNewExerciseID)
             iExerciseID = sNewExerciseID
 
@@ -274,7 +274,7 @@ Public Class clsExercise_Master
                       "Exercise_Type_ID = " & iExTypeID & ", " & _
                       "Exercise_Date = '" & util.FormatDate(dtExDate) & "', " & _
                       "Exercise_Time = " & util.StrOrNull(sExTime, True, True) & ", " & _
-                      "Exercise_Minutes = " & fExMinutes & ", " & _
+                      "Exercise_Minutes = " & util.NumberOrNull(fExMinutes) & ", " & _
                       "Exercise_Day = " & util.StrOrNull(sExDay, True, True) & ", " & _
                       "Comment = " & util.StrOrNull(sComment, True, True) & " " & _
                       "WHERE Exercise_ID = " & iExerciseID

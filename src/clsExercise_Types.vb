@@ -68,9 +68,9 @@ Public Class clsExercise_Types
 
             ' get the new exercise_type_id for the record just created
             If iCnt > 0 Then
-                ' Reads the highest id in the table as the id of the row just inserted. This only
+                ' Reads the user's highest id as the id of the row just inserted. This only
                 ' runs when the insert reported at least one row.
-                sSql = "SELECT MAX(Exercise_Type_ID) FROM Exercise_Types"
+                sSql = "SELECT MAX(Exercise_Type_ID) FROM Exercise_Types WHERE User_ID = " & iUserID
                 db.ExecScalarSQL(sSql, sNew_ID)
             End If
 
@@ -143,7 +143,7 @@ Public Class clsExercise_Types
                     db.ExecSQL(sSql, iCnt, Nothing)
 
                     ' get the field_id assigned to the row just inserted
-                    sSql = "SELECT MAX(Field_ID) FROM Exercise_Type_Field_Def"
+                    sSql = "SELECT MAX(Field_ID) FROM Exercise_Type_Field_Def WHERE Exercise_Type_ID = " & iExTypeID
                     ' The new field's id must be read here so it joins the kept-id list. Otherwise
                     ' the id from the previous pass is used, and the cleanup below deletes the new
                     ' field.

@@ -54,15 +54,14 @@ Public Class clsWeight
             Dim sTemp As String = ""
 
             sSQL = "INSERT INTO User_Weight (Weight_Date, Pounds, Kilograms, User_ID) VALUES " & _
-            "('" & util.FormatDate(dtWeightDate) & "', " & dPounds & ", " & dKilograms & ", " & iUserID & ")"
+            "('" & util.FormatDate(dtWeightDate) & "', " & util.NumberOrNull(dPounds) & ", " & util.NumberOrNull(dKilograms) & ", " & iUserID & ")"
             db.ExecSQL(sSQL, iRows)
 
             If iRows > 0 Then
 
                 'Get the new Weight ID for the calling code
-                sSQL = "SELECT MAX(Weight_ID) FROM User_Weight"
-                ' The returned ID is the highest Weight_ID in the whole table, not only this
-                ' user's rows.
+                sSQL = "SELECT MAX(Weight_ID) FROM User_Weight WHERE User_ID = " & iUserID
+                ' The returned ID is the highest Weight_ID among this user's rows.
                 db.ExecScalarSQL(sSQL, sTemp)
 
             End If
@@ -89,7 +88,7 @@ Public Class clsWeight
             iRows = 0
             If iWeightID <> -1 Then
                 sSQL = "UPDATE User_Weight SET Weight_Date = '" & util.FormatDate(dtWeightDate) & _
-                "', Pounds = " & dPounds & ", Kilograms = " & dKilograms & " WHERE Weight_ID = " & iWeightID
+                "', Pounds = " & util.NumberOrNull(dPounds) & ", Kilograms = " & util.NumberOrNull(dKilograms) & " WHERE Weight_ID = " & iWeightID
                 db.ExecSQL(sSQL, iRows)
             End If
             ' False both when no record ID was set and when no row matched it.

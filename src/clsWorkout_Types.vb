@@ -62,9 +62,8 @@ Public Class clsWorkout_Types
             If iRows > 0 Then
 
                 'Get the new Workout ID for the calling code
-                sSQL = "SELECT MAX(Workout_Type_ID) FROM Workout_Types"
-                ' The new ID is the highest Workout_Type_ID in the table, not only this exercise
-                ' type's.
+                sSQL = "SELECT MAX(Workout_Type_ID) FROM Workout_Types WHERE Exercise_Type_ID = " & iExTypeID
+                ' The new ID is the highest Workout_Type_ID of this exercise type.
                 db.ExecScalarSQL(sSQL, sTemp)
 
             End If

@@ -186,6 +186,16 @@ Public Class ctrlPaceCalc
                             End If
                         End If
                     End If
+                ElseIf txtMiles.Text = "" Then
+                    ' An emptied box blanks what was worked out from it and keeps what the user
+                    ' typed: the time in Time mode is worked out, in Pace mode the paces are.
+                    txtKilometers.Text = ""
+                    If rdoCalcTime.Checked Then
+                        txtTime.Text = ""
+                    Else
+                        txtMilesPace.Text = ""
+                        txtKilometersPace.Text = ""
+                    End If
                 Else
                     ' An unparseable entry loses its last character. Setting Text raises
                     ' TextChanged again, so trimming repeats until the text parses.
@@ -236,6 +246,14 @@ Public Class ctrlPaceCalc
                                 txtKilometersPace.Text = util.GetMPH(txtTime.Text.Trim, txtKilometers.Text.Trim)
                             End If
                         End If
+                    End If
+                ElseIf txtKilometers.Text = "" Then
+                    txtMiles.Text = ""
+                    If rdoCalcTime.Checked Then
+                        txtTime.Text = ""
+                    Else
+                        txtMilesPace.Text = ""
+                        txtKilometersPace.Text = ""
                     End If
                 Else
                     txtKilometers.Text = Microsoft.VisualBasic.Left(txtKilometers.Text, txtKilometers.Text.Length - 1)

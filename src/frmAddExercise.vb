@@ -1079,8 +1079,8 @@ Public Class frmAddExercise
 
                 ' Assigning Text inside this handler fires it again. A non-numeric entry loses its
                 ' last character and the shorter text is parsed again, so "5a" ends as "5" and is
-                ' converted.
-                If Double.TryParse(txtMiles.Text, dbl) = True Then
+                ' converted. An emptied box empties kilometres and the pace.
+                If Double.TryParse(txtMiles.Text, dbl) = True Or txtMiles.Text = "" Then
                     'value passed in is numeric
                     txtKilometers.Text = util.ComputeKilometers(txtMiles.Text.Trim())
                     CalcPace()
@@ -1114,7 +1114,7 @@ Public Class frmAddExercise
 
                 ' As with miles, cutting the last character re-fires this handler on the shorter
                 ' text.
-                If Double.TryParse(txtKilometers.Text, dbl) = True Then
+                If Double.TryParse(txtKilometers.Text, dbl) = True Or txtKilometers.Text = "" Then
                     'value passed in is numeric
                     txtMiles.Text = util.ComputeMiles(txtKilometers.Text.Trim())
                     CalcPace()

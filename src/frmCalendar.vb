@@ -280,9 +280,12 @@ Public Class frmCalendar
                 txtCourse.Visible = True
                 lblCourse.Visible = True
                 txtCourse.Width = 155
+                ' The course box is taken, so user field values start at the distance box.
+                iCntr = 1
+                iNumExistingControls = 1
             Else
-                ' iNumExistingControls counts the course, distance and pace boxes this exercise
-                ' type leaves free. The user field values loop below fills only that many boxes.
+                ' iNumExistingControls ends past the course, distance and pace boxes this exercise
+                ' type leaves free. The user field values loop below fills only those boxes.
                 iNumExistingControls += 1
                 txtCourse.Visible = False
                 lblCourse.Visible = False
@@ -318,8 +321,8 @@ Public Class frmCalendar
                 lblPace.Visible = False
             End If
 
-            ' User field values are placed by position. Value 0 goes in the course box when the
-            ' type has no courses, value 1 in the distance box and value 2 in the pace box, and
+            ' User field values are placed by position. Position 0 is the course box when the
+            ' type has no courses, position 1 the distance box and position 2 the pace box, and
             ' these two are used only when the type has no distance. The counter sets the box, so
             ' the order of UserFieldValues decides which label each value gets.
             For Each fld In exMst.UserFieldValues

@@ -191,14 +191,13 @@ Public Class frmCourses
             Dim test As Double
 
             If txtMiles.ReadOnly = False Then
-                ' TryParse fails on an empty box as well as on bad characters.
-                If Double.TryParse(txtMiles.Text, test) = True Then
+                ' An empty box converts to an empty one, as ComputeKilometers gives "" for it.
+                If Double.TryParse(txtMiles.Text, test) = True Or txtMiles.Text = "" Then
                     txtKilometers.Text = util.ComputeKilometers(txtMiles.Text.Trim)
                 Else
                     ' Removes the last character, assuming the bad one was just typed at the end.
                     ' Setting Text re-raises this event, so "3.1x" becomes "3.1" and kilometres
-                    ' are recomputed. On an empty box Length - 1 is -1, Left throws, and the Catch
-                    ' sets kilometres to "0".
+                    ' are recomputed.
                     txtMiles.Text = Strings.Left(txtMiles.Text, txtMiles.Text.Length - 1)
                     ' Resetting Text moves the caret to the start; put it back at the end for
                     ' further typing.
@@ -230,11 +229,10 @@ Public Class frmCourses
 
             ' Same read-only guard as the miles box, preventing a conversion loop.
             If txtKilometers.ReadOnly = False Then
-                If Double.TryParse(txtKilometers.Text, test) = True Then
+                If Double.TryParse(txtKilometers.Text, test) = True Or txtKilometers.Text = "" Then
                     txtMiles.Text = util.ComputeMiles(txtKilometers.Text.Trim)
                 Else
-                    ' Same trimming as miles: "5k" becomes "5"; an emptied box throws and the
-                    ' Catch sets miles to "0".
+                    ' Same trimming as miles: "5k" becomes "5"; an emptied box empties miles.
                     txtKilometers.Text = Strings.Left(txtKilometers.Text, txtKilometers.Text.Length - 1)
                     txtKilometers.SelectionStart = txtKilometers.Text.Length
                 End If

@@ -7,7 +7,7 @@ Public Class frmPlotData
     Private bDistance_Is_Miles As Boolean
     Private bCalculate_Pace As Boolean
     Private util As clsUtilityLib
-    Private notify As clsNotify
+    Private notify As New clsNotify
     Private bDataFormIsOpen As Boolean = False
 
     Private Sub frmPlotData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

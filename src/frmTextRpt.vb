@@ -287,13 +287,13 @@ Public Class frmTextRpt
                                   "                 "
                 lblTotals.Text &= "Exercises=" & iNumExercises
                 ' "##.##" rounds to two places and shows no leading zero, so 0.5 appears as .5.
-                lblTotals.Text &= " Avg " & strDistMeasurement & "=" & Format(dblTotalDistance / iNumExercises, "##.##")
+                lblTotals.Text &= " Avg " & strDistMeasurement & "=" & Format(dblTotalDistance / Math.Max(iNumExercises, 1), "##.##")
                 lblTotals.Text &= " Avg Time=" & util.MinutesToString(dblTotalMinutes / iNumExercises)
 
                 'add total averages per time period
                 If rdoSummaryRpt.Checked Or rdoWeeklyRpt.Checked Then
-                    'find number of periods (months/weeks)
-                    x = dtblRpt.Rows.Count
+                    'find number of periods (months/weeks); a report with no rows counts as one
+                    x = Math.Max(dtblRpt.Rows.Count, 1)
 
                     lblTotals.Text &= vbCrLf & _
                                   "                 "
@@ -335,7 +335,7 @@ Public Class frmTextRpt
                 'add total averages per time period
                 If rdoSummaryRpt.Checked Or rdoWeeklyRpt.Checked Then
                     'find number periods (months/weeks)
-                    x = dtblRpt.Rows.Count
+                    x = Math.Max(dtblRpt.Rows.Count, 1)
 
                     lblTotals.Text &= vbCrLf & _
                                   "                 "
@@ -1047,7 +1047,7 @@ Public Class frmTextRpt
                     ' This is the per-row average: a period with 40 distance over 5 exercises
                     ' shows 8.
                     strRow(m) = Format(util.DsFltField(dtblRpt, l, strSummaryField & "Distance") / _
-                        util.DsIntField(dtblRpt, l, "NumExercises"), "##.##")
+                        Math.Max(util.DsIntField(dtblRpt, l, "NumExercises"), 1), "##.##")
                     m += 1
                 End If
 

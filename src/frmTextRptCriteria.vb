@@ -174,11 +174,12 @@ Public Class frmTextRptCriteria
 
             'add the distance
             'error handling protects if value was not filled in correctly
-            If extype.Inc_Distance AndAlso (txtDistanceValue.Text.Trim <> "0" And cbDistanceEquals.Text <> "") Then
+            If extype.Inc_Distance AndAlso (util.VerifyNumber(txtDistanceValue.Text) <> 0 And cbDistanceEquals.Text <> "") Then
                 ' The distance label's text is used as the column name, so with miles, ">=" and 5
-                ' the condition is "AND Miles >= 5 ". A value of 0 or no chosen comparison adds no
-                ' distance condition.
-                sDistance = "AND " & lblDistance.Text & " " & cbDistanceEquals.Text & " " & txtDistanceValue.Text.Trim & " "
+                ' the condition is "AND Miles >= 5 ". A value of 0, an empty box or no chosen
+                ' comparison adds no distance condition. Only the number read from the box is
+                ' written, so typed text never reaches the query.
+                sDistance = "AND " & lblDistance.Text & " " & cbDistanceEquals.Text & " " & util.NumberOrNull(util.VerifyNumber(txtDistanceValue.Text)) & " "
                 'set a list of the selected criteria
                 sSelectedCriteria &= ControlChars.NewLine & "Distance"
             End If

@@ -141,7 +141,8 @@ Public Class frmWeight
                 ' Setting the other box's Text fires its TextChanged handler, but that box is
                 ' ReadOnly, so the handler does nothing and the two handlers never call each other
                 ' in a loop.
-                If Double.TryParse(txtPounds.Text, PoundAmount) Then
+                ' An emptied box empties the other, so Save still finds no weight.
+                If Double.TryParse(txtPounds.Text, PoundAmount) Or txtPounds.Text = "" Then
                     txtKilograms.Text = util.ComputeKilograms(txtPounds.Text.Trim)
                 Else
                     ' When the text doesn't parse, the last character is dropped. Setting Text
@@ -162,7 +163,7 @@ Public Class frmWeight
         Try
             If Not txtKilograms.ReadOnly Then
                 Dim KilogramAmount As Double
-                If Double.TryParse(txtKilograms.Text, KilogramAmount) Then
+                If Double.TryParse(txtKilograms.Text, KilogramAmount) Or txtKilograms.Text = "" Then
                     txtPounds.Text = util.ComputePounds(txtKilograms.Text.Trim)
                 Else
                     txtKilograms.Text = Microsoft.VisualBasic.Left(txtKilograms.Text, txtKilograms.Text.Length - 1)

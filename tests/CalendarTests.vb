@@ -130,6 +130,31 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
+    Public Sub LinkOfATypeWithCoursesButNoDistanceShowsBothItsFields()
+        Dim extype As New clsExercise_Types
+        extype.User_ID = iUserID
+        extype.Exercise_Type = "Weights"
+        extype.Inc_Courses = True
+        extype.UserFields = New ArrayList From {New Field_Def With {.FieldID = -1, .FieldName = "Sets", .IsActive = True},
+                                                New Field_Def With {.FieldID = -1, .FieldName = "Reps", .IsActive = True}}
+        extype.Exercise_Type_ID = extype.InsertExerciseType()
+        extype.GetExerciseType()
+        Dim exMst As New clsExercise_Master
+        exMst.Exercise_Type_ID = extype.Exercise_Type_ID
+        exMst.Exercise_Date = dtFirst
+        exMst.Exercise_Time = "0:30:00"
+        exMst.Miles = -1
+        exMst.Kilometers = -1
+        exMst.UserFieldValues = New ArrayList From {New Field_Value With {.FieldID = CType(extype.UserFields(0), Field_Def).FieldID, .FieldValue = "3"},
+                                                    New Field_Value With {.FieldID = CType(extype.UserFields(1), Field_Def).FieldID, .FieldValue = "12"}}
+        Dim iEx As Integer = exMst.InsertExerciseRecord()
+        Dim frm As frmCalendar = OpenCalendar()
+        RaiseClick(Link(frm, iEx))
+        Assert.Equal({"Sets:", "3", "Reps:", "12"}, {frm.lblDistance.Text, frm.txtDistance.Text, frm.lblPace.Text, frm.txtPace.Text})
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub TotalsTypeChangedShowsItsSpeedAndIsKeptAtTheNextStart()
         AddExercise(TypeID(iUserID, "Cycling"), dtFirst, "1:30:00", 20)
         Dim frm As frmCalendar = OpenCalendar()

@@ -147,6 +147,35 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub FractionalWeightIsWrittenUnderACommaCulture()
+        Dim cultureWas As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim weight As New clsWeight
+            weight.User_ID = iUserID
+            weight.Weight_Date = New Date(2026, 2, 1)
+            weight.Pounds = 160.5
+            weight.Kilograms = 72.8
+            weight.Weight_ID = weight.InsertWeight()
+            weight.Pounds = 161.5
+            Assert.True(weight.UpdateWeight())
+            Assert.Equal(161.5, CDbl(weight.GetWeightForUser(False).Tables(0).Rows(0)("Pounds")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultureWas
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CourseLoadedRenamedAndUpdatedStaysActive()
+        Dim course As New clsCourses
+        course.Course_ID = AddCourse(TypeID(iUserID, "Running"), "Park Loop")
+        course.GetCourse()
+        course.Course_Name = "Lake Loop"
+        course.UpdateCourse()
+        Assert.Equal("Lake Loop", CStr(course.GetCourses(True).Tables(0).Rows(0)("Course_Name")))
+    End Sub
+
+    <Fact>
     Public Sub NamesAreFoundWhateverTheirCase()
         Dim user As New clsUsers
         user.User_Name = "ALICE"

@@ -76,6 +76,10 @@ Public Class FormsTests
                         ClickWithMouse(frmCourse.txtMiles)
                         TypeKeys(f, "3.1")
                         Assert.Equal("4.99", frmCourse.txtKilometers.Text)
+                        frmCourse.txtMiles.SelectAll()
+                        TypeKeys(f, "")
+                        Assert.Equal("", frmCourse.txtKilometers.Text)
+                        TypeKeys(f, "3.1")
                         ClickWithMouse(frmCourse.txtDescription)
                         TypeKeys(f, "by the lake")
                         ClickWithMouse(frmCourse.cmdInsert)
@@ -119,6 +123,21 @@ Public Class FormsTests
         Dim dt As DataTable = weight.GetWeightForUser(False).Tables(0)
         Assert.Equal(New Date(2026, 2, 3), CDate(dt.Rows(0)("Weight_Date")))
         Assert.Equal(72.57, CDbl(dt.Rows(0)("Kilograms")))
+
+        ' In kilograms, a weight typed and then deleted leaves both boxes empty and is refused.
+        Dim dtUsers As DataTable = New clsUsers().GetUsers().Tables(0)
+        dtUsers.Rows(0)("Weight_Is_Pounds") = False
+        Call New clsUsers().UpdateUsers(dtUsers)
+        WithDialogs(Sub() frm.AddWeightToolStripMenuItem.PerformClick(),
+                    Sub(f)
+                        Dim frmWg As frmWeight = CType(f, frmWeight)
+                        frmWg.txtKilograms.Text = "70"
+                        frmWg.txtKilograms.Text = ""
+                        frmWg.cmdSave.PerformClick()
+                        Assert.Equal({"", "A value must be entered for Kilograms"}, {frmWg.txtPounds.Text, frmWg.lblErrorMsg.Text})
+                        f.Close()
+                    End Sub)
+        Assert.Equal(1, weight.GetWeightForUser(False).Tables(0).Rows.Count)
         frm.Close()
     End Sub
 
@@ -147,6 +166,8 @@ Public Class FormsTests
                         calc.txtTime.Text = "0:25:30"
                         Assert.Equal("8:14", calc.txtMilesPace.Text)
                         Assert.Equal("5:07", calc.txtKilometersPace.Text)
+                        calc.txtMiles.Text = ""
+                        Assert.Equal({"", "0:25:30"}, {calc.txtKilometers.Text, calc.txtTime.Text})
                         f.Close()
                     End Sub)
         frm.Close()

@@ -41,6 +41,10 @@ Public Class ReportTests
                         frmRpt.cmdCreateRpt.PerformClick()
                         Assert.Equal(3, DataRows(frmRpt.dgvRpt))
                         frmRpt.rdoDateRange.Checked = True
+                        frmRpt.dtPickBegin.Value = dtFirst.AddYears(-2)
+                        frmRpt.dtPickEnd.Value = dtFirst.AddYears(-2)
+                        frmRpt.cmdCreateRpt.PerformClick()
+                        Assert.DoesNotContain("NaN", frmRpt.lblTotals.Text)
                         frmRpt.dtPickBegin.Value = dtFirst.AddYears(-1)
                         frmRpt.dtPickEnd.Value = dtFirst.AddYears(-1)
                         frmRpt.cmdCreateRpt.PerformClick()
@@ -75,6 +79,8 @@ Public Class ReportTests
                         frmRpt.rdoWeeklyRpt.Checked = True
                         frmRpt.cmdCreateRpt.PerformClick()
                         Assert.True(DataRows(frmRpt.dgvRpt) >= 2)
+                        ' The weeks with no exercise between last year's and this month's.
+                        Assert.DoesNotContain("NaN", String.Join(" ", frmRpt.dgvRpt.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(c) CStr(c.FormattedValue))))
                         frmRpt.rdoRaceRpt.Checked = True
                         frmRpt.cmdCreateRpt.PerformClick()
                         Assert.Equal(1, DataRows(frmRpt.dgvRpt))
@@ -93,15 +99,24 @@ Public Class ReportTests
                         frmRpt.cmdRptCriteria.PerformClick()
                         frmRpt.cmdCreateRpt.PerformClick()
                         Assert.Equal(1, DataRows(frmRpt.dgvRpt))
+                        ' A comparison with the value box emptied adds no distance condition.
+                        frmRpt.cmdRptCriteria.PerformClick()
+                        frmRpt.cmdCreateRpt.PerformClick()
+                        Assert.Equal(3, DataRows(frmRpt.dgvRpt))
                         f.Close()
                     End Sub,
-                    Sub(f)
-                        Dim frmCrit As frmTextRptCriteria = CType(f, frmTextRptCriteria)
-                        frmCrit.cbDistanceEquals.Text = ">="
-                        frmCrit.txtDistanceValue.Text = "4"
-                        frmCrit.cmdOK.PerformClick()
-                    End Sub)
+                    Sub(f) TypeDistance(f, "4"),
+                    Sub(f) TypeDistance(f, ""))
         frm.Close()
+    End Sub
+
+    Private Shared Sub TypeDistance(ByVal f As Form, ByVal sValue As String)
+        Dim frmCrit As frmTextRptCriteria = CType(f, frmTextRptCriteria)
+        frmCrit.cbDistanceEquals.Text = ">="
+        Dim txtBox As TextBox = frmCrit.txtDistanceValue.Controls.OfType(Of TextBox).Single
+        txtBox.SelectAll()
+        txtBox.SelectedText = sValue
+        frmCrit.cmdOK.PerformClick()
     End Sub
 
     <Fact>
