@@ -129,6 +129,9 @@ Public Class clsExercise_Types
             "WHERE Exercise_Type_ID = " & iExTypeID
             db.ExecSQL(sSql, iCnt, Nothing)
 
+            ' With no custom field list, as on insert, the stored fields are left as they are.
+            If aUserFields Is Nothing Then Return True
+
             ' Every field's Sort_Order is rewritten from its list position, so reordering the list
             ' reorders the stored fields.
             For i = 0 To aUserFields.Count - 1
@@ -191,6 +194,7 @@ Public Class clsExercise_Types
                     db.ExecSQL(sSql, iCnt, Nothing)
                 Next
             End If
+            Return True
 
         Catch ex As Exception
             Throw New Exception("clsExercise_Types.UpdateExerciseType->" & ex.Message, ex)

@@ -21,6 +21,7 @@ Public Class clsNotify
             frm.ErrorMsg = sMsg
             frm.Title = sTitle
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             Throw New Exception("clsNotify.ErrorNotification->" & ex.Message, ex)
         End Try

@@ -82,7 +82,7 @@ Public Class clsReports
                 fTotalMinutes += util.GetMinutes(util.DsStrField(dsData.Tables(0), i, "Exercise_Time", False, Nothing))
             Next i
 
-            If dtCurrentDate.Month = Now.Month Then
+            If dtCurrentDate.Month = Now.Month And dtCurrentDate.Year = Now.Year Then
                 dtCurrentDate = Now
             End If
 
@@ -384,7 +384,7 @@ Public Class clsReports
                 iMonthEx += 1
                 iTotalExercises += 1
             Next i
-            AddRowToSummaryRpt(dtblReport, strMonthYear, fMinutes, fMonthDist, iMonthEx)
+            If strMonthYear <> "" Then AddRowToSummaryRpt(dtblReport, strMonthYear, fMinutes, fMonthDist, iMonthEx)
 
             Return dtblReport
         Catch ex As Exception

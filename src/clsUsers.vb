@@ -91,6 +91,7 @@ Public Class clsUsers
                     db.ExecSQL(sSQL, iRows, Nothing)
                 Next
             End If
+            Return True
         Catch ex As Exception
             Throw New Exception("clsUsers.UpdateUsers->" & ex.Message, ex)
         End Try

@@ -987,6 +987,7 @@ Public Class frmAddExercise
             'if we get back to here then the user has either added / edited any course values and closed the screen.
             'refill combobox in case any new records were added / edited so it will be up to date
             FillCoursesComboBox()
+            frm.Dispose()
         Catch ex As Exception
             Dim eh As clsErrorHandler
             eh = New clsErrorHandler
@@ -1007,6 +1008,7 @@ Public Class frmAddExercise
             'if we get back to here then the user has either added / edited any equipment values and closed the screen.
             'refill combobox in case any new records were added / edited so it will be up to date
             FillEquipmentComboBox()
+            frm.Dispose()
         Catch ex As Exception
             Dim eh As clsErrorHandler
             eh = New clsErrorHandler
@@ -1027,6 +1029,7 @@ Public Class frmAddExercise
             'if we get back to here then the user has either added / edited any workout values and closed the screen.
             'refill combobox in case any new records were added / edited so it will be up to date
             FillWorkoutComboBox()
+            frm.Dispose()
         Catch ex As Exception
             Dim eh As clsErrorHandler
             eh = New clsErrorHandler
@@ -1250,6 +1253,7 @@ Public Class frmAddExercise
                 sAgeGroupPlace = frm.Age_Group_Place
                 sOverallPlace = frm.Overall_Place
             End If
+            frm.Dispose()
         Catch ex As Exception
             Throw New Exception("frmAddExercise.OpenRaceDetailForm->" & ex.Message, ex)
         End Try

@@ -98,8 +98,8 @@ Public Class frmEquipmentRpt
 
                 util.FillComboBox(cbExerciseType, ds, hashExercises, "Exercise_Type", "Exercise_Type_ID")
                 If iExTypeID = -1 Then
-                    ' Set the selected item to the first one in the list
-                    cbExerciseType.SelectedIndex = 0
+                    ' Set the selected item to the first one in the list, when there is one
+                    If cbExerciseType.Items.Count > 0 Then cbExerciseType.SelectedIndex = 0
                     cbExerciseType.Enabled = True
                 Else
                     extype.Exercise_Type_ID = iExTypeID
@@ -142,9 +142,12 @@ Public Class frmEquipmentRpt
             ' The argument is the inverse of Show Inactive, so it is True when inactive equipment
             ' is hidden.
             dtblEquipment = rpt.GetEquipmentRpt(chkShowAll.Checked = False)
-            ' Returns before FillChart, so on an empty result the chart is not redrawn.
+            ' Returns before FillChart, so on an empty result the chart is only emptied.
             If dtblEquipment.Rows.Count = 0 Then
                 dgvEquipment.Rows.Clear()
+                zedChrtEquipment.GraphPane.CurveList.Clear()
+                zedChrtEquipment.GraphPane.GraphObjList.Clear()
+                zedChrtEquipment.Refresh()
                 notify.WarningNotification("No Equipment defined for this exercise", _
                     "Missing Data Values")
                 Exit Sub

@@ -116,6 +116,7 @@ Public Class frmSelectExercise
       ' Ids are stored as strings, so they are converted back here.
       frm.Exercise_Type_ID = CType(hashExercises.Item(sButtonText), Integer)
       frm.ShowDialog()
+      frm.Dispose()
       Me.Close()
     Catch ex As Exception
       Dim errHandler As clsErrorHandler = New clsErrorHandler()

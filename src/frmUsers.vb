@@ -7,9 +7,9 @@ Public Class frmUsers
 
     Private Sub frmUsers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
+            notify = New clsNotify
             users = New clsUsers
             util = New clsUtilityLib
-            notify = New clsNotify
             ' Index 0 defaults new users to Miles and Pounds.
             cbDistanceUnits.SelectedIndex = 0
             cbWeightUnits.SelectedIndex = 0

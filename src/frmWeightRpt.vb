@@ -89,9 +89,11 @@ Public Class frmWeightRpt
 
             'If there aren't any weight records for the user then display message and exit
             If ds.Tables(0).Rows.Count = 0 Then
-                ' On an empty result only the grid is emptied. The chart keeps what the previous
-                ' report drew.
+                ' On an empty result the grid and the chart are emptied.
                 dgvWeight.Rows.Clear()
+                zedChrtWeight.GraphPane.CurveList.Clear()
+                zedChrtWeight.GraphPane.GraphObjList.Clear()
+                zedChrtWeight.Refresh()
                 notify.WarningNotification("No weight records entered in the time period for this user!", "Missing Data Values")
                 Exit Sub
             End If
@@ -259,6 +261,7 @@ Public Class frmWeightRpt
 
             'Show frmWeight Form
             frmWgt.ShowDialog()
+            frmWgt.Dispose()
 
             'Repopulate gridview
             DoWeightRpt()
