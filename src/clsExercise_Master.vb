@@ -371,13 +371,13 @@ Public Class clsExercise_Master
 
         Try
 
-            Dim dsReturn As String = ""
+            Dim sReturn As String = ""
             Dim sSelect As String
 
             sSelect = "SELECT Is_Race FROM Exercise_Detail WHERE Exercise_ID = " & iExerciseID
-            db.ExecScalarSQL(sSelect, dsReturn)
+            db.ExecScalarSQL(sSelect, sReturn)
 
-            Return util.BoolToString(dsReturn, "True", "False")
+            Return util.BoolToString(sReturn, "True", "False")
 
         Catch ex
 
@@ -393,15 +393,15 @@ Public Class clsExercise_Master
 
         Try
 
-            Dim dsReturn As String = ""
+            Dim sReturn As String = ""
 
             Dim sSelect As String = "SELECT Field_ID FROM Exercise_Type_Field_Value " & _
                                     "WHERE Exercise_ID = " & iExerciseID & " " & _
                                     "AND Field_ID = " & iFieldID
-            db.ExecScalarSQL(sSelect, dsReturn)
+            db.ExecScalarSQL(sSelect, sReturn)
 
             'If record was found...
-            If dsReturn <> "" Then
+            If sReturn <> "" Then
                 Return True
             Else
                 Return False

@@ -1070,7 +1070,7 @@ Public Class ctrlCalendar
                 'Redimension Array to Add Label
                 ReDim Preserve ctrlChildControls(0 To iArrayIndex)
                 'Read in Control (Label) and Increment Index
-                ctrlChildControls(iArrayIndex) = DirectCast(Me.Controls.Item(iArrayIndex), Control)
+                ctrlChildControls(iArrayIndex) = Me.Controls.Item(iArrayIndex)
             Next
 
             'Only iterate through and remove the controls in the list if 

@@ -139,8 +139,8 @@ Public Class frmCalendar
             CtrlCalendar1.CalendarTitle = "ExerciseLog2"
             CtrlCalendar1.CalendarBackColor = userprefs.GetCalendarBackColorPref
             CtrlCalendar1.CalendarForeColor = userprefs.GetCalendarForeColorPref
-            CtrlCalendar1.ButtonWidth = 75
-            CtrlCalendar1.ButtonHeight = 75
+            CtrlCalendar1.ButtonWidth = iButtonWidth
+            CtrlCalendar1.ButtonHeight = iButtonHeight
         Catch Ex As Exception
             Throw New Exception("frmCalendar.SetupCalendar->" & Ex.Message, Ex)
         End Try
